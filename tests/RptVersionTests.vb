@@ -26,7 +26,7 @@ Public Class RptVersionTests
         Dim oOut As New IO.StringWriter
         Console.SetOut(oOut)
         Example.Program.Main({"rev12.rpt", "text.rpt", "Tests.dll"})
-        Dim sLines As String() = oOut.ToString().Split(vbLf)
+        Dim sLines As String() = oOut.ToString().Split(Environment.NewLine)
         Assert.Equal(3, sLines.Length)
         Assert.Equal("rev12.rpt" & vbTab & "12", sLines(0))
         Assert.NotEqual("text.rpt" & vbTab, sLines(1))
