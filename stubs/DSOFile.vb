@@ -8,13 +8,17 @@ Namespace DSOFile
     End Class
     Public Class OleDocumentProperties
         Private p_oFileSystem As POIFSFileSystem
-        Public SummaryProperties As New SummaryProperties
         Public Sub Open(ByVal sFileName As String, ByVal bReadOnly As Boolean, ByVal eOptions As dsoFileOpenOptions)
             p_oFileSystem = New POIFSFileSystem(New IO.FileInfo(sFileName), bReadOnly)
-            If p_oFileSystem.Root.HasEntry(SummaryInformation.DEFAULT_STREAM_NAME) Then
-                SummaryProperties.RevisionNumber = New SummaryInformation(PropertySetFactory.Create(p_oFileSystem.Root, SummaryInformation.DEFAULT_STREAM_NAME)).RevNumber
-            End If
         End Sub
+        Public ReadOnly Property SummaryProperties As SummaryProperties
+            Get
+                SummaryProperties = New SummaryProperties
+                If p_oFileSystem.Root.HasEntry(SummaryInformation.DEFAULT_STREAM_NAME) Then
+                    SummaryProperties.RevisionNumber = New SummaryInformation(PropertySetFactory.Create(p_oFileSystem.Root, SummaryInformation.DEFAULT_STREAM_NAME)).RevNumber
+                End If
+            End Get
+        End Property
         Public Sub Close(ByVal bSaveBeforeClose As Boolean)
             p_oFileSystem.Close()
         End Sub
