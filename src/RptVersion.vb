@@ -44,7 +44,12 @@ Public Class RptVersion
             objDocProps = Nothing
             Return ""
         End Try
-        GetReportVersion = objDocProps.SummaryProperties.RevisionNumber
+        Try
+            GetReportVersion = objDocProps.SummaryProperties.RevisionNumber
+        Catch oEx As Exception
+            p_strErrorMsg = oEx.Message
+            GetReportVersion = ""
+        End Try
         objDocProps.Close(False)
         objDocProps = Nothing
     End Function

@@ -15,7 +15,7 @@ Public Class RptVersionTests
 
     <Fact>
     Sub getVersionFailsOnMissingOrNonOleFile()
-        For Each sPath As String In {"missing.rpt", "text.rpt"}
+        For Each sPath As String In {"missing.rpt", "text.rpt", "damaged.rpt"}
             Assert.Equal("", p_oPlugin.getVersion(sPath))
             Assert.NotEqual("", p_oPlugin.err)
         Next
