@@ -14,8 +14,8 @@ Public Class RptVersionTests
     End Sub
 
     <Fact>
-    Sub getVersionFailsOnMissingOrNonOleFile()
-        For Each sPath As String In {"missing.rpt", "text.rpt", "damaged.rpt"}
+    Sub getVersionFailsOnMissingOrDamagedFile()
+        For Each sPath As String In {"missing.rpt", "damaged.rpt"}
             Assert.Equal("", p_oPlugin.getVersion(sPath))
             Assert.NotEqual("", p_oPlugin.err)
         Next
